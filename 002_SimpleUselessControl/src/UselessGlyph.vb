@@ -102,6 +102,23 @@ Partial Public Class UselessGlyph
         SetBoxes()
 
     End Sub
+
+    ''' <summary>
+    ''' SetBoxes
+    ''' </summary>
+    ''' <remarks>Lays out the title across the top of Bounds and, below it, the busy, hand, no and cross squares side by side</remarks>
+    Private Sub SetBoxes()
+        Const gap As Integer = 4
+        Dim r As Rectangle = Bounds
+        Using titleFont As New Font("Arial", 12, FontStyle.Bold)
+            titleBox = New Rectangle(r.X, r.Y, r.Width, titleFont.Height + gap)
+        End Using
+        Dim side As Integer = Math.Min((r.Width - 5 * gap) \ 4, r.Bottom - titleBox.Bottom - 2 * gap)
+        busyBox = New Rectangle(r.X + gap, titleBox.Bottom + gap, side, side)
+        handBox = New Rectangle(busyBox.Right + gap, busyBox.Y, side, side)
+        noBox = New Rectangle(handBox.Right + gap, busyBox.Y, side, side)
+        crossBox = New Rectangle(noBox.Right + gap, busyBox.Y, side, side)
+    End Sub
 #End Region
 
 #Region "ImplementToGlyph"

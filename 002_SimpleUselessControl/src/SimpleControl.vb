@@ -26,16 +26,17 @@ Public Class SimpleControl
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
 
-        Dim Format As New StringFormat() With _
+        Using Format As New StringFormat() With _
             {
             .Alignment = StringAlignment.Far,
             .LineAlignment = StringAlignment.Center
-            }
+            }, ForeBrush As New SolidBrush(ForeColor)
 
-        ' Both lines are right-aligned in 20-pixel-high bands that end 10 pixels before the right
-        ' edge; this caption takes the top band.
-        e.Graphics.DrawString("Select Me", Font, New SolidBrush(ForeColor), New Rectangle(0, 0, Width - 10, 20), Format)
+            ' Both lines are right-aligned in 20-pixel-high bands that end 10 pixels before the right
+            ' edge; this caption takes the top band.
+            e.Graphics.DrawString("Select Me", Font, ForeBrush, New Rectangle(0, 0, Width - 10, 20), Format)
 
-        e.Graphics.DrawString(Message, Font, Brushes.Red, New Rectangle(0, Height - 20, Width - 10, 20), Format)
+            e.Graphics.DrawString(Message, Font, Brushes.Red, New Rectangle(0, Height - 20, Width - 10, 20), Format)
+        End Using
     End Sub
 End Class

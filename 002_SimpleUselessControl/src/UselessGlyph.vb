@@ -49,6 +49,8 @@ Partial Public Class UselessGlyph
         ' The same about Move and Resize I'm interested to be informed
         AddHandler relatedControl.Move, AddressOf Me.relatedControl_Move
         AddHandler relatedControl.Resize, AddressOf Me.relatedControl_Resize
+        ' Once the control is gone, the selection service must no longer hold this glyph
+        AddHandler relatedControl.Disposed, Sub() RemoveHandler Me.selectionSvc.SelectionChanged, AddressOf Me.selectionService_SelectionChanged
     End Sub
 
 #End Region
@@ -100,7 +102,8 @@ Partial Public Class UselessGlyph
     Private Sub relatedControl_Resize(ByVal sender As Object, ByVal e As EventArgs)
         ' Set the helper's Grid
         SetBoxes()
-
+        ' As for a move, the zones must be drawn again at the new size
+        UselessAdorner.Invalidate()
     End Sub
 
     ''' <summary>
@@ -183,10 +186,12 @@ Partial Public Class UselessGlyph
 
             Using symbolPen As Pen = New Pen(Brushes.Blue, 1) With {.DashStyle = DashStyle.Solid}
                 'Draw the Title
-                Dim titleFont As New Font("Arial", 12, FontStyle.Bold)
-                ' The title is centered both horizontally and vertically inside titleBox.
-                Dim sf As New StringFormat() With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-                pe.Graphics.DrawString("This is the Title", titleFont, Brushes.Red, titleBox, sf)
+                Using titleFont As New Font("Arial", 12, FontStyle.Bold)
+                    ' The title is centered both horizontally and vertically inside titleBox.
+                    Using sf As New StringFormat() With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                        pe.Graphics.DrawString("This is the Title", titleFont, Brushes.Red, titleBox, sf)
+                    End Using
+                End Using
                 ' Draw Ellipse for the Busy
                 pe.Graphics.DrawEllipse(symbolPen, Me.busyBox)
                 ' One pen is reused, and each change stays in effect for every later shape. The

@@ -166,13 +166,12 @@ Partial Public Class UselessGlyph
     Public Overrides ReadOnly Property Bounds As Rectangle
         Get
             ' Find the control owned by this rule.
-            Dim rgn As Point = behaviorSvc.ControlToAdornerWindow(relatedControl)
+            Dim location As Point = behaviorSvc.ControlToAdornerWindow(relatedControl)
             ' I take a couple of information useful to use the user control
-            Dim r As New Rectangle(rgn.X, rgn.Y, relatedControl.Width, relatedControl.Height)
             ' The location is in adorner-window coordinates, and the size is the control's own.
             ' For example, a control mapped to (40,30) and sized 200x100 gives the rectangle
             ' (40,30)-(240,130).
-            Return r
+            Return New Rectangle(location.X, location.Y, relatedControl.Width, relatedControl.Height)
         End Get
     End Property
     ''' <summary>
